@@ -29,10 +29,10 @@ Public Class Form1
             .Columns.Item(1).Width = 555
             .Columns.Item(2).HeaderText = "Exits"
             ' Columns 2 and 3 are hidden; Lv1Load stores the attachment path in column 3.
-            .Columns.Item(2).Width = 0
+            .Columns.Item(2).Width = .Columns.Item(2).MinimumWidth
             .Columns.Item(2).Visible = False
             .Columns.Item(3).HeaderText = ""
-            .Columns.Item(3).Width = 0
+            .Columns.Item(3).Width = .Columns.Item(3).MinimumWidth
             .Columns.Item(3).Visible = False
        
         End With
@@ -126,7 +126,7 @@ Public Class Form1
         Dim option1 As New OpenQA.Selenium.Chrome.ChromeOptions()
         ChromeDrv = New OpenQA.Selenium.Chrome.ChromeDriver(chromeMin, option1)
         Try
-            ChromeDrv.Navigate().GoToUrl("https://web.whatsapp.com/")
+            ChromeDrv.Navigate().GoToUrl(My.Settings.WebClientUrl)
         Catch
 
         End Try

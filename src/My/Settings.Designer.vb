@@ -42,6 +42,15 @@ Namespace My
                 Return defaultInstance
             End Get
         End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(), _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("https://web.whatsapp.com/")> _
+        Public ReadOnly Property WebClientUrl() As String
+            Get
+                Return CType(Me("WebClientUrl"), String)
+            End Get
+        End Property
     End Class
 End Namespace
 
