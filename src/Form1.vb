@@ -3,8 +3,8 @@ Imports System.Data.OleDb
 ''' <summary>
 ''' Fills a grid from the Wa table at load, then drives a Chrome session through the messaging web
 ''' client, one grid row per contact. GetLogin creates the shared ChromeDrv and blocks until the
-''' logged-in marker shows, so it must run before either sending routine. Column 0 gives the number
-''' to search, column 1 the text and hidden column 3 the file path.
+''' logged-in marker shows or two minutes pass, so it must run before either sending routine.
+''' Column 0 gives the number to search, column 1 the text and hidden column 3 the file path.
 ''' </summary>
 Public Class Form1
     Dim ChromeDrv As OpenQA.Selenium.Chrome.ChromeDriver
@@ -61,10 +61,12 @@ Public Class Form1
         rec.Close()
     End Sub
     Private Function GetSendingFunction3()
-        ' Any exception silently ends the whole loop, so rows after the first failure are not
-        ' sent.
-        Try
-            For I As Integer = 0 To Grid.RowCount - 1
+        ' A row that throws is marked with the error and the loop goes on with the next row; the
+        ' grid's new-row line ends it.
+        For I As Integer = 0 To Grid.RowCount - 1
+            If Grid.Rows(I).IsNewRow Then Exit For
+            Try
+                Grid.Rows(I).ErrorText = ""
                 Dim elem As OpenQA.Selenium.IWebElement = ChromeDrv.FindElement(OpenQA.Selenium.By.XPath("//*[@id='side']/div[1]/div/label/div/div[2]"))
                 elem.SendKeys(Grid.Rows(I).Cells(0).Value)
 
@@ -76,13 +78,16 @@ Public Class Form1
                 elem2.SendKeys(Grid.Rows(I).Cells(1).Value)
 
                 ChromeDrv.FindElementByClassName("_1E0Oz").Click()
-            Next
-        Catch
-        End Try
+            Catch ex As Exception
+                Grid.Rows(I).ErrorText = ex.Message
+            End Try
+        Next
     End Function
     Private Function GetSendingMsgWithAttachment()
-        Try
-            For I As Integer = 0 To Grid.RowCount - 1
+        For I As Integer = 0 To Grid.RowCount - 1
+            If Grid.Rows(I).IsNewRow Then Exit For
+            Try
+                Grid.Rows(I).ErrorText = ""
                 Dim elem As OpenQA.Selenium.IWebElement = ChromeDrv.FindElement(OpenQA.Selenium.By.XPath("//*[@id='side']/div[1]/div/label/div/div[2]"))
                 elem.SendKeys(Grid.Rows(I).Cells(0).Value)
 
@@ -92,20 +97,24 @@ Public Class Form1
                 ' Sending the path to the file input attaches the file without opening a dialog.
                 ChromeDrv.FindElement(OpenQA.Selenium.By.CssSelector("input[type='file']")).SendKeys(Grid.Rows(I).Cells(3).Value)
 
-                ' A fixed 3.5 s wait, then 10 ms polling with no timeout until the send icon
+                ' A fixed 3.5 s wait, then 10 ms polling for up to a minute until the send icon
                 ' shows; the 2 s pause below spaces out contacts.
                 System.Threading.Thread.Sleep(3500)
+                Dim SendUntil As Date = Now.AddMinutes(1)
                 Do
                     System.Threading.Thread.Sleep(10)
-                Loop Until IsSendBtnActivate() = True
+                Loop Until IsSendBtnActivate() = True Or Now > SendUntil
 
                 If IsSendBtnActivate() = True Then
                     ChromeDrv.FindElement(OpenQA.Selenium.By.CssSelector("span[data-icon='send']")).Click()
+                Else
+                    Grid.Rows(I).ErrorText = "The send icon did not show."
                 End If
                 System.Threading.Thread.Sleep(2000)
-            Next
-        Catch
-        End Try
+            Catch ex As Exception
+                Grid.Rows(I).ErrorText = ex.Message
+            End Try
+        Next
     End Function
 
     Private Sub cmdSendSMS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSendSMS.Click
@@ -124,6 +133,7 @@ Public Class Form1
         Dim chromeMin As OpenQA.Selenium.Chrome.ChromeDriverService = OpenQA.Selenium.Chrome.ChromeDriverService.CreateDefaultService()
         chromeMin.HideCommandPromptWindow = True
         Dim option1 As New OpenQA.Selenium.Chrome.ChromeOptions()
+        If ChromeDrv IsNot Nothing Then ChromeDrv.Quit()
         ChromeDrv = New OpenQA.Selenium.Chrome.ChromeDriver(chromeMin, option1)
         Try
             ChromeDrv.Navigate().GoToUrl(My.Settings.WebClientUrl)
@@ -136,12 +146,17 @@ Public Class Form1
         Catch ex As Exception
 
         End Try
-        ' Polls until the user logs in, with no timeout, because IsLoggedIn returns False while
-        ' the marker is absent.
+        ' Polls until the user logs in, for up to two minutes, because IsLoggedIn returns False
+        ' while the marker is absent.
+        Dim LoginUntil As Date = Now.AddMinutes(2)
         Do
             System.Threading.Thread.Sleep(10)
-        Loop Until IsLoggedIn() = True
+        Loop Until IsLoggedIn() = True Or Now > LoginUntil
     End Function
+
+    Private Sub Form1_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        If ChromeDrv IsNot Nothing Then ChromeDrv.Quit()
+    End Sub
 
 
     Private Function IsLoggedIn() As Boolean

@@ -46,28 +46,44 @@ Public Class Form1Tests
         Assert.Equal({2000L, 3000L, 4000L}, seen)
     End Sub
 
-    ' Presses the button with the given option, waits until the stand-in has recorded the given
-    ' number of messages, then quits Chrome and the stand-in and returns the record.
-    Function Send(ByVal opt As String, ByVal messages As Integer) As String()
-        Dim record As New List(Of String)
-        ' The port is the one in App.config.
+    ' Starts the web client stand-in on the port in App.config, adding each line it prints to record.
+    Function StartStandIn(ByVal record As List(Of String)) As Process
         Dim standIn As Process = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(Folder, "WebClient.exe") & """ 50123") With {.UseShellExecute = False, .RedirectStandardOutput = True})
         AddHandler standIn.OutputDataReceived, Sub(sender, e)
                                                    If e.Data IsNot Nothing Then SyncLock record : record.Add(e.Data) : End SyncLock
                                                End Sub
         standIn.BeginOutputReadLine()
+        Return standIn
+    End Function
+
+    Sub Press(ByVal f As Form1)
+        CType(f.Controls.Find("cmdSendSMS", True)(0), Button).PerformClick()
+    End Sub
+
+    Function Driver(ByVal f As Form1) As OpenQA.Selenium.Remote.RemoteWebDriver
+        Return GetType(Form1).GetField("ChromeDrv", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)
+    End Function
+
+    ' Presses the button with the given option, waits until the stand-in has recorded the given
+    ' number of messages, then closes the form and stops the stand-in, and returns the record
+    ' followed by "failed: " and the number of each row that the grid marks with an error.
+    Function Send(ByVal opt As String, ByVal messages As Integer) As String()
+        Dim record As New List(Of String)
+        Dim standIn As Process = StartStandIn(record)
         Using f As New Form1
             Try
                 f.Show()
                 CType(f.Controls.Find(opt, True)(0), RadioButton).Checked = True
-                CType(f.Controls.Find("cmdSendSMS", True)(0), Button).PerformClick()
+                Press(f)
                 Dim until As Date = Now.AddSeconds(20)
                 Do While record.Count < messages AndAlso Now < until
                     Threading.Thread.Sleep(100)
                 Loop
+                For Each row As DataGridViewRow In CType(f.Controls.Find("Grid", True)(0), DataGridView).Rows
+                    If row.ErrorText <> "" Then SyncLock record : record.Add("failed: " & row.Cells(0).Value) : End SyncLock
+                Next
             Finally
-                Dim chromeDrv As Object = GetType(Form1).GetField("ChromeDrv", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)
-                If chromeDrv IsNot Nothing Then chromeDrv.Quit()
+                f.Close()
                 standIn.Kill()
             End Try
         End Using
@@ -77,16 +93,49 @@ Public Class Form1Tests
     End Function
 
     <Fact>
+    Sub PressingAgainOrClosingQuitsTheEarlierBrowser()
+        WriteWa()
+        Dim standIn As Process = StartStandIn(New List(Of String))
+        Try
+            Using f As New Form1
+                f.Show()
+                Press(f)
+                Dim first As OpenQA.Selenium.Remote.RemoteWebDriver = Driver(f)
+                Press(f)
+                Dim second As OpenQA.Selenium.Remote.RemoteWebDriver = Driver(f)
+                f.Close()
+                Assert.Null(first.SessionId)
+                Assert.Null(second.SessionId)
+            End Using
+        Finally
+            standIn.Kill()
+        End Try
+    End Sub
+
+    ' No stand-in runs, so the page never loads and the logged-in marker never shows.
+    <Fact>
+    Sub PressingGivesUpWhenTheClientNeverSignsIn()
+        WriteWa({1, "111", "Hello one", ""})
+        Using f As New Form1
+            f.Show()
+            Dim pressing As New Threading.Thread(Sub() Press(f)) With {.IsBackground = True}
+            pressing.Start()
+            Assert.True(pressing.Join(TimeSpan.FromMinutes(3)))
+            f.Close()
+        End Using
+    End Sub
+
+    <Fact>
     Sub TextSendsEachRowsMessageToItsNumber()
-        WriteWa({1, "111", "Hello one", ""}, {2, "222", "Hello two", ""})
-        Assert.Equal({"111: Hello one", "222: Hello two"}, Send("optText", 2))
+        WriteWa({1, "111", "Hello one", ""}, {2, "222", DBNull.Value, ""}, {3, "333", "Hello three", ""})
+        Assert.Equal({"111: Hello one", "333: Hello three", "failed: 222"}, Send("optText", 2))
     End Sub
 
     <Fact>
     Sub DocumentsSendsEachRowsFileToItsNumber()
         File.WriteAllText(Path.Combine(Folder, "one.txt"), "abc")
         File.WriteAllText(Path.Combine(Folder, "two.txt"), "defgh")
-        WriteWa({1, "111", "", Path.Combine(Folder, "one.txt")}, {2, "222", "", Path.Combine(Folder, "two.txt")})
-        Assert.Equal({"111: one.txt (3 bytes)", "222: two.txt (5 bytes)"}, Send("optDocuments", 2))
+        WriteWa({1, "111", "", Path.Combine(Folder, "one.txt")}, {2, "222", "", Path.Combine(Folder, "none.txt")}, {3, "333", "", Path.Combine(Folder, "two.txt")})
+        Assert.Equal({"111: one.txt (3 bytes)", "333: two.txt (5 bytes)", "failed: 222"}, Send("optDocuments", 2))
     End Sub
 End Class
