@@ -28,7 +28,7 @@ Public Class Form1
             .Columns.Item(1).HeaderText = "Message"
             .Columns.Item(1).Width = 555
             .Columns.Item(2).HeaderText = "Exits"
-            ' Columns 2 and 3 are hidden; Lv1Load stores the attachment path in column 3.
+            ' Columns 2 and 3 are hidden; GridLoad stores the attachment path in column 3.
             .Columns.Item(2).Width = .Columns.Item(2).MinimumWidth
             .Columns.Item(2).Visible = False
             .Columns.Item(3).HeaderText = ""
@@ -36,12 +36,12 @@ Public Class Form1
             .Columns.Item(3).Visible = False
        
         End With
-        Call Lv1Load()
+        Call GridLoad()
 
     End Sub
 
 
-    Private Sub Lv1Load()
+    Private Sub GridLoad()
         Dim Lst1 As New DataGridViewCheckBoxColumn, rec As DAO.Recordset, a As String
         ' cnDao is opened by Module1; rows arrive in T1 order, and clearing the grid first keeps a
         ' reload from duplicating them.
@@ -60,7 +60,7 @@ Public Class Form1
         End While
         rec.Close()
     End Sub
-    Private Function GetSendingFunction3()
+    Private Function GetSendingMsg()
         ' A row that throws is marked with the error and the loop goes on with the next row; the
         ' grid's new-row line ends it.
         For I As Integer = 0 To Grid.RowCount - 1
@@ -123,7 +123,7 @@ Public Class Form1
         Call GetLogin()
         If IsLoggedIn() = True Then
             If optText.Checked = True Then
-                GetSendingFunction3()
+                GetSendingMsg()
             Else
                 GetSendingMsgWithAttachment()
             End If
