@@ -1,5 +1,3 @@
-Imports System.Data.OleDb
-
 ''' <summary>
 ''' Fills a grid from the Wa table at load, then drives a Chrome session through the messaging web
 ''' client, one grid row per contact. GetLogin creates the shared ChromeDrv and blocks until the
@@ -42,7 +40,7 @@ Public Class Form1
 
 
     Private Sub GridLoad()
-        Dim Lst1 As New DataGridViewCheckBoxColumn, rec As DAO.Recordset, a As String
+        Dim rec As DAO.Recordset, a As String
         ' cnDao is opened by Module1; rows arrive in T1 order, and clearing the grid first keeps a
         ' reload from duplicating them.
         rec = cnDao.OpenRecordset("Select * From Wa Order By T1")
@@ -141,11 +139,6 @@ Public Class Form1
 
         End Try
         System.Threading.Thread.Sleep(1200)
-        Try
-
-        Catch ex As Exception
-
-        End Try
         ' Polls until the user logs in, for up to two minutes, because IsLoggedIn returns False
         ' while the marker is absent.
         Dim LoginUntil As Date = Now.AddMinutes(2)
