@@ -65,15 +65,13 @@ Public Class Form1
             If Grid.Rows(I).IsNewRow Then Exit For
             Try
                 Grid.Rows(I).ErrorText = ""
-                Dim elem As OpenQA.Selenium.IWebElement = ChromeDrv.FindElement(OpenQA.Selenium.By.XPath("//*[@id='side']/div[1]/div/label/div/div[2]"))
-                elem.SendKeys(Grid.Rows(I).Cells(0).Value)
+                ChromeDrv.FindElement(OpenQA.Selenium.By.XPath("//*[@id='side']/div[1]/div/label/div/div[2]")).SendKeys(Grid.Rows(I).Cells(0).Value)
 
                 ' Enter in the search field opens the matching chat before the compose box is
                 ' looked up.
                 ChromeDrv.FindElementByClassName("_2_1wd").SendKeys(OpenQA.Selenium.Keys.Enter)
 
-                Dim elem2 As OpenQA.Selenium.IWebElement = ChromeDrv.FindElement(OpenQA.Selenium.By.XPath("//*[@id='main']/footer/div[1]/div[2]/div/div[2]"))
-                elem2.SendKeys(Grid.Rows(I).Cells(1).Value)
+                ChromeDrv.FindElement(OpenQA.Selenium.By.XPath("//*[@id='main']/footer/div[1]/div[2]/div/div[2]")).SendKeys(Grid.Rows(I).Cells(1).Value)
 
                 ChromeDrv.FindElementByClassName("_1E0Oz").Click()
             Catch ex As Exception
@@ -86,8 +84,7 @@ Public Class Form1
             If Grid.Rows(I).IsNewRow Then Exit For
             Try
                 Grid.Rows(I).ErrorText = ""
-                Dim elem As OpenQA.Selenium.IWebElement = ChromeDrv.FindElement(OpenQA.Selenium.By.XPath("//*[@id='side']/div[1]/div/label/div/div[2]"))
-                elem.SendKeys(Grid.Rows(I).Cells(0).Value)
+                ChromeDrv.FindElement(OpenQA.Selenium.By.XPath("//*[@id='side']/div[1]/div/label/div/div[2]")).SendKeys(Grid.Rows(I).Cells(0).Value)
 
                 ChromeDrv.FindElementByClassName("_2_1wd").SendKeys(OpenQA.Selenium.Keys.Enter)
 
