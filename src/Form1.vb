@@ -40,7 +40,7 @@ Public Class Form1
 
 
     Private Sub GridLoad()
-        Dim rec As DAO.Recordset, a As String
+        Dim rec As DAO.Recordset, RowIndex As Integer
         ' cnDao is opened by Module1; rows arrive in T1 order, and clearing the grid first keeps a
         ' reload from duplicating them.
         rec = cnDao.OpenRecordset("Select * From Wa Order By T1")
@@ -48,9 +48,9 @@ Public Class Form1
 
         While rec.EOF = False
             With Grid
-                a = .Rows.Add(rec.Fields.Item("waNumber").Value)
-                .Rows(a).Cells(1).Value = rec.Fields.Item("msg").Value
-                .Rows(a).Cells(3).Value = rec.Fields.Item("m1").Value & ""
+                RowIndex = .Rows.Add(rec.Fields.Item("waNumber").Value)
+                .Rows(RowIndex).Cells(1).Value = rec.Fields.Item("msg").Value
+                .Rows(RowIndex).Cells(3).Value = rec.Fields.Item("m1").Value & ""
        
             End With
 
@@ -125,11 +125,11 @@ Public Class Form1
         End If
     End Sub
     Function GetLogin()
-        Dim chromeMin As OpenQA.Selenium.Chrome.ChromeDriverService = OpenQA.Selenium.Chrome.ChromeDriverService.CreateDefaultService()
-        chromeMin.HideCommandPromptWindow = True
-        Dim option1 As New OpenQA.Selenium.Chrome.ChromeOptions()
+        Dim chromeService As OpenQA.Selenium.Chrome.ChromeDriverService = OpenQA.Selenium.Chrome.ChromeDriverService.CreateDefaultService()
+        chromeService.HideCommandPromptWindow = True
+        Dim chromeOptions As New OpenQA.Selenium.Chrome.ChromeOptions()
         If ChromeDrv IsNot Nothing Then ChromeDrv.Quit()
-        ChromeDrv = New OpenQA.Selenium.Chrome.ChromeDriver(chromeMin, option1)
+        ChromeDrv = New OpenQA.Selenium.Chrome.ChromeDriver(chromeService, chromeOptions)
         Try
             ChromeDrv.Navigate().GoToUrl(My.Settings.WebClientUrl)
         Catch
